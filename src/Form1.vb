@@ -147,7 +147,7 @@ Checks:     strx = CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\{492457384
             If strx = "" Then 'Have not been registered before
                 ' DateSerial rolls an overflowing day into the next month, so 20 January plus 15
                 ' gives 4 February.
-                strx = CStr(DateSerial(Year(Today), Month(Today), Day(Today) + 15))
+                strx = CStr(DateSerial(Year(Today), Month(Today), DateAndTime.Day(Today) + 15))
                 codeit(strx, "Code")
                 ' The date is written with CStr and later read with CDate, so both depend on the
                 ' current culture's date format.
