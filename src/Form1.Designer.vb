@@ -236,7 +236,7 @@ Partial Class Form1
         '
         Me.Mnu_Activate.Name = "Mnu_Activate"
         Me.Mnu_Activate.Size = New System.Drawing.Size(135, 22)
-        Me.Mnu_Activate.Text = "&Activate"
+        Me.Mnu_Activate.Text = "Activate"
         '
         'Mnu_Schedule
         '

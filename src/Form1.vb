@@ -417,8 +417,8 @@ Action3:
             If AValue3.Recurrence = "Weekly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Weekday" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Monthly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue3.DateValue)))
-            If AValue3.Recurrence = "Year" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue3.DateValue)))
-            If AValue3.Recurrence <> "Year" And AValue3.Recurrence <> "Monthly" And AValue3.Recurrence <> "Weekday" And AValue3.Recurrence <> "Weekly" And AValue3.Recurrence <> "Daily" Then AValue3.Action = "" : AValue3.FileName = "" : AValue3.Recurrence = ""
+            If AValue3.Recurrence = "Yearly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue3.DateValue)))
+            If AValue3.Recurrence <> "Yearly" And AValue3.Recurrence <> "Monthly" And AValue3.Recurrence <> "Weekday" And AValue3.Recurrence <> "Weekly" And AValue3.Recurrence <> "Daily" Then AValue3.Action = "" : AValue3.FileName = "" : AValue3.Recurrence = ""
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -441,8 +441,8 @@ Action4:
             If AValue4.Recurrence = "Weekly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Weekday" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Monthly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue4.DateValue)))
-            If AValue4.Recurrence = "Year" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue4.DateValue)))
-            If AValue4.Recurrence <> "Year" And AValue4.Recurrence <> "Monthly" And AValue4.Recurrence <> "Weekday" And AValue4.Recurrence <> "Weekly" And AValue4.Recurrence <> "Daily" Then AValue4.Action = "" : AValue4.FileName = "" : AValue4.Recurrence = ""
+            If AValue4.Recurrence = "Yearly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue4.DateValue)))
+            If AValue4.Recurrence <> "Yearly" And AValue4.Recurrence <> "Monthly" And AValue4.Recurrence <> "Weekday" And AValue4.Recurrence <> "Weekly" And AValue4.Recurrence <> "Daily" Then AValue4.Action = "" : AValue4.FileName = "" : AValue4.Recurrence = ""
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -465,8 +465,8 @@ Action5:
             If AValue5.Recurrence = "Weekly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Weekday" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Monthly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue5.DateValue)))
-            If AValue5.Recurrence = "Year" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue5.DateValue)))
-            If AValue5.Recurrence <> "Year" And AValue5.Recurrence <> "Monthly" And AValue5.Recurrence <> "Weekday" And AValue5.Recurrence <> "Weekly" And AValue5.Recurrence <> "Daily" Then AValue5.Action = "" : AValue5.FileName = "" : AValue5.Recurrence = ""
+            If AValue5.Recurrence = "Yearly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue5.DateValue)))
+            If AValue5.Recurrence <> "Yearly" And AValue5.Recurrence <> "Monthly" And AValue5.Recurrence <> "Weekday" And AValue5.Recurrence <> "Weekly" And AValue5.Recurrence <> "Daily" Then AValue5.Action = "" : AValue5.FileName = "" : AValue5.Recurrence = ""
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
