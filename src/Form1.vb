@@ -215,7 +215,7 @@ Programmek:
             GoTo Loc1
         ElseIf myaccesx = "Active" Then 'Activate TMCounter
             CmbFunction.Text = "Schedule Function"
-            Me.Hide()
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide)) 'A Hide inside Load is undone by the Show that raised it
             ' The button still reads "Activate" from the designer, so this call switches the timer
             ' on. Its first tick comes only after Load returns, by which time the slots below are
             ' loaded.
