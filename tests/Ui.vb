@@ -19,6 +19,7 @@ Module Ui
     Private ReadOnly Steps As New Queue(Of KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form)))
     Private ReadOnly Boxes As New List(Of String)
     Private WithEvents Poll As System.Windows.Forms.Timer
+    Private ReadOnly Waited As New Stopwatch
 
     Sub New()
         Environment.SetEnvironmentVariable("ASD_EXITWINDOWS_LOG", ExitLog)
@@ -65,6 +66,7 @@ Module Ui
         For Each Take In Takes
             Steps.Enqueue(Take)
         Next
+        Waited.Restart()
         Poll.Start()
         Call1()
         Poll.Stop()
@@ -72,24 +74,34 @@ Module Ui
         Return New List(Of String)(Boxes)
     End Function
 
+    ''' <summary>
+    ''' Takes the next step once its form is open. The step runs from the form's message queue,
+    ''' not inside this tick, so that a box it opens in turn finds the timer free; after a minute
+    ''' without its form, every modal form is closed so that the test fails instead of waiting.
+    ''' </summary>
     Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
         If Steps.Count = 0 Then Return
         For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
             If Open.Visible AndAlso Steps.Peek().Key(Open) Then
-                Steps.Dequeue().Value.Invoke(Open)
+                Dim Take As Action(Of Form) = Steps.Dequeue().Value
+                Open.BeginInvoke(Sub() Take(Open))
+                Waited.Restart()
                 Return
             End If
         Next
+        If Waited.Elapsed.TotalSeconds > 60 Then
+            For Each Open As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                Open.Close()
+            Next
+        End If
     End Sub
 
     ''' <summary>A step that clicks the button of that caption in a message box.</summary>
     Public Function Box(ByVal Button As String) As KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))
-        Return New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(
-            Function(Open) Open.GetType().Name = "MessageBoxForm",
-            Sub(Open)
-                Boxes.Add(CStr(Open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Open)))
-                Open.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
-            End Sub)
+        Return Named("MessageBoxForm", Sub(Open)
+                                           Boxes.Add(CStr(Open.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Open)))
+                                           Open.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Button).PerformClick()
+                                       End Sub)
     End Function
 
     ''' <summary>A step that hands the open dialog of type T to the test.</summary>
@@ -97,10 +109,44 @@ Module Ui
         Return New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(Open) TypeOf Open Is T, Sub(Open) Act(DirectCast(Open, T)))
     End Function
 
+    ''' <summary>A step that hands the open form of a class Mono keeps to itself to the test.</summary>
+    Public Function Named(ByVal TypeName As String, ByVal Act As Action(Of Form)) As KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))
+        Return New KeyValuePair(Of Func(Of Form, Boolean), Action(Of Form))(Function(Open) Open.GetType().Name = TypeName, Act)
+    End Function
+
+    ''' <summary>Types a path into Mono's file dialog and clicks its Open button.</summary>
+    Public Sub Pick(ByVal Chooser As FileDialog, ByVal Path As String)
+        Dim Field = Function(Name As String) Chooser.GetType().BaseType.GetField(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Chooser)
+        DirectCast(Field("fileNameComboBox"), ComboBox).Text = Path
+        DirectCast(Field("openSaveButton"), Button).PerformClick()
+    End Sub
+
     ''' <summary>Raises an event the way its source does, through its On... method.</summary>
     Public Sub Raise(ByVal Source As Object, ByVal Method As String, Optional ByVal Args As EventArgs = Nothing)
         Source.GetType().GetMethod(Method, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(Source, New Object() {If(Args, EventArgs.Empty)})
     End Sub
+
+    Public ReadOnly Property Main As ASD20.Form1
+        Get
+            Return ASD20.My.MyProject.Forms.Form1
+        End Get
+    End Property
+
+    ''' <summary>Starts the program anew: new default instances, as a new process has.</summary>
+    Public Sub Start()
+        ASD20.My.MyProject.Forms.Form1 = Nothing
+        ASD20.My.MyProject.Forms.Reminder = Nothing
+        Main.Show()
+    End Sub
+
+    ''' <summary>The registry key of schedule slot 1 to 5.</summary>
+    Public Function Slot(ByVal Number As Integer) As String
+        Return Key.Replace("b4c2}", "b4c" & Number & Number & "}")
+    End Function
+
+    Public Function ExitRequests() As String
+        Return IO.File.ReadAllText(ExitLog)
+    End Function
 
     ''' <summary>A value as the program stores it, read back through its own codeit.</summary>
     Public Function Stored(ByVal Name As String, Optional ByVal Subkey As String = Key) As String
