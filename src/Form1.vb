@@ -119,6 +119,9 @@ Friend Class Form1
         codeit(Reminder.ReminderTime, "Code") : codeit(Reminder.SnoozeText, "Code")
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{48a878478e846k86a67}", Reminder.ReminderTime)
         My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{48a878478e846l86a67}", Reminder.SnoozeText)
+        ' Mono does not dispose the tray icon with the form; left showing, its finalizer hangs or
+        ' fails the process as it ends.
+        SASNotifyIcon.Visible = False
     End Sub
 
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
