@@ -35,15 +35,16 @@ Public Class JobTests
                    Dim Expired As String = CStr(Today.AddDays(-1))
                    codeit(Expired, "Code")
                    Registry.SetValue(Key, "{48a878478e846b86a67}", Expired)
-                   Dim Texts = Answer(AddressOf Start, Box("No"))
+                   Dim Program1 As Form1 = Nothing
+                   Dim Texts = Answer(Sub() Program1 = Start(), Box("No"))
                    Assert.StartsWith("Product Expired.", Texts.Single())
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                    Assert.Equal(Today, CDate(Stored("{58b871478e856b86b85}", Slot(5))).Date)
 
-                   Texts = Answer(AddressOf Start, Box("Yes"), Box("OK"), Dialog(Of Reg_Form)(Sub(Dialog1) Dialog1.Cmd_Cancel.PerformClick()), Box("OK"))
+                   Texts = Answer(Sub() Program1 = Start(), Box("Yes"), Box("OK"), Dialog(Of Reg_Form)(Sub(Dialog1) Dialog1.Cmd_Cancel.PerformClick()), Box("OK"))
                    Assert.StartsWith("Unable to load web page.", Texts(1))
                    Assert.Equal("Invalid Key. Program will now exit", Texts(2))
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                End Sub)
     End Sub
 
@@ -141,7 +142,7 @@ Public Class JobTests
     <Fact>
     Public Sub J7_CountDownShutsDownAtZero()
         Ui.Run(Sub()
-                   Start()
+                   Dim Program1 As Form1 = Start()
                    Main.CmbFunction.Text = "Relative Time"
                    Main.TxtCount.Text = "2"
                    Main.CmdSaS(0).PerformClick()
@@ -150,7 +151,7 @@ Public Class JobTests
                    Assert.Equal("", ExitRequests())
                    Raise(Main.TMCounter, "OnTick")
                    Assert.Equal("ExitWindowsEx EWX_FORCE EWX_POWEROFF" & vbLf, ExitRequests())
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                    Assert.Equal(Today, CDate(Stored("{58b871478e856b86b85}", Slot(1))).Date)
                End Sub)
     End Sub
@@ -158,7 +159,7 @@ Public Class JobTests
     <Fact>
     Public Sub J8_FixedTimeShutsDownAtThePickersTime()
         Ui.Run(Sub()
-                   Start()
+                   Dim Program1 As Form1 = Start()
                    Activate("Fixed Time")
                    Dim Picker As DateTimePicker = Main.DtTime
                    Picker.Value = Now.AddHours(1)
@@ -171,7 +172,7 @@ Public Class JobTests
                        If ExitRequests() <> "" Then Exit For
                    Next
                    Assert.Equal("ExitWindowsEx EWX_FORCE EWX_POWEROFF" & vbLf, ExitRequests())
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                End Sub)
     End Sub
 
@@ -219,7 +220,7 @@ Public Class JobTests
     <Fact>
     Public Sub J10_ScheduleFiresTheFirstDueSlotEachTick()
         Ui.Run(Sub()
-                   Start()
+                   Dim Program1 As Form1 = Start()
                    Dim Marker As String = Path.GetTempFileName()
                    File.Delete(Marker)
                    Dim Script As String = Marker & ".sh"
@@ -241,7 +242,7 @@ Public Class JobTests
 
                    Raise(Main.TMCounter, "OnTick")
                    Assert.Equal("ExitWindowsEx EWX_FORCE EWX_REBOOT" & vbLf, ExitRequests())
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                    Assert.Equal("", Stored("{58a871478e856b86b85}", Slot(2)))
                End Sub)
     End Sub
@@ -330,10 +331,10 @@ Public Class JobTests
     <Fact>
     Public Sub J14_QuickRestartExitsAndAsksToReboot()
         Ui.Run(Sub()
-                   Start()
+                   Dim Program1 As Form1 = Start()
                    Main.MnuC_Restart.PerformClick()
                    Assert.Equal("ExitWindowsEx EWX_FORCE EWX_REBOOT" & vbLf, ExitRequests())
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                    Assert.Equal(Today, CDate(Stored("{58b871478e856b86b85}", Slot(1))).Date)
                End Sub)
     End Sub
@@ -367,14 +368,14 @@ Public Class JobTests
     <Fact>
     Public Sub J17_ExitSavesTheSlotsAndSnoozeForTheNextStart()
         Ui.Run(Sub()
-                   Start()
+                   Dim Program1 As Form1 = Start()
                    Dim Slot2 As New Form1.Avalue With {.Action = "Reminder", .FileName = "Water the plants", .DateValue = CStr(#3/4/2031 6:00:00 PM#), .Recurrence = "Monthly"}
                    Dim Snooze As String = CStr(#3/5/2031 9:15:00 AM#)
                    Main.AValue2 = Slot2
                    Program.Forms.Reminder.ReminderTime = Snooze
                    Program.Forms.Reminder.SnoozeText = "Stretch"
                    Main.SASMnu_Exit.PerformClick()
-                   Assert.False(Main.Visible)
+                   AssertEnded(Program1)
                    Assert.Equal("Water the plants", Stored("{58c871478e856b86b85}", Slot(2)))
 
                    Start()

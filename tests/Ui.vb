@@ -40,6 +40,7 @@ Module Ui
                                           For Each Open As Form In Application.OpenForms.Cast(Of Form).ToList()
                                               Open.Dispose()
                                           Next
+                                          EndMain()
                                       End Try
                                   End Sub)
         Thread1.SetApartmentState(ApartmentState.STA)
@@ -133,10 +134,26 @@ Module Ui
     End Property
 
     ''' <summary>Starts the program anew: new default instances, as a new process has.</summary>
-    Public Sub Start()
-        ASD20.My.MyProject.Forms.Form1 = Nothing
+    Public Function Start() As ASD20.Form1
+        EndMain()
         ASD20.My.MyProject.Forms.Reminder = Nothing
-        Main.Show()
+        Dim Program1 As ASD20.Form1 = Main
+        Program1.Show()
+        Return Program1
+    End Function
+
+    ''' <summary>
+    ''' Disposes the main form's default instance. Mono's NotifyIcon does not join the form's
+    ''' container, so a tray icon left showing is disposed apart; else its finalizer hangs the run.
+    ''' </summary>
+    Private Sub EndMain()
+        If ASD20.My.MyProject.Forms.m_Form1 IsNot Nothing Then ASD20.My.MyProject.Forms.m_Form1.SASNotifyIcon.Dispose()
+        ASD20.My.MyProject.Forms.Form1 = Nothing
+    End Sub
+
+    ''' <summary>The program has ended: its window is closed and its tray icon gone.</summary>
+    Public Sub AssertEnded(ByVal Program1 As ASD20.Form1)
+        Assert.False(Program1.Visible Or Program1.SASNotifyIcon.Visible)
     End Sub
 
     ''' <summary>The registry key of schedule slot 1 to 5.</summary>
