@@ -32,7 +32,7 @@ Partial Class frmAbout
         Me.Lbl_Title.Name = "Lbl_Title"
         Me.Lbl_Title.Size = New System.Drawing.Size(260, 23)
         Me.Lbl_Title.TabIndex = 1
-        Me.Lbl_Title.Text = "Welnoria AutoShutDown 2.0"
+        Me.Lbl_Title.Text = "Auto Shut Down"
         Me.Lbl_Title.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '
         'OK_Button
@@ -57,7 +57,7 @@ Partial Class frmAbout
         Me.Name = "frmAbout"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
-        Me.Text = "About Welnoria AutoShutDown 2.0"
+        Me.Text = "About Auto Shut Down"
         Me.ResumeLayout(False)
 
     End Sub

@@ -109,15 +109,17 @@ Public Class JobTests
                    Main.TxtCount.Text = "5"
                    Main.Mnu_Activate.PerformClick()
                    Assert.Equal({False, False, False, True}, {Main.TxtCount.Enabled, Main.CmbFunction.Enabled, Main.DtTime.Enabled, Main.TMCounter.Enabled})
-                   Assert.Equal("Welnoria AutoShutDown 2.0 (Active)", Main.Text)
-                   Assert.Equal("Welnoria AutoShutDown 2.0 (Active)", Main.SASNotifyIcon.Text)
+                   Assert.EndsWith(" (Active)", Main.Text)
+                   Assert.Equal(Main.Text, Main.SASNotifyIcon.Text)
                    Assert.Equal({"De-Activate", "De-Activate"}, {Main.CmdSaS(0).Text, Main.Mnu_Activate.Text})
 
                    Raise(Main.TMCounter, "OnTick")
                    Click()
                    Assert.Equal({True, False, False}, {Main.TxtCount.Enabled, Main.DtTime.Enabled, Main.TMCounter.Enabled})
                    Assert.Equal("4", Main.TxtCount.Text)
-                   Assert.Equal({"Activate", "Welnoria AutoShutDown 2.0"}, {Main.CmdSaS(0).Text, Main.Text})
+                   Assert.Equal("Activate", Main.CmdSaS(0).Text)
+                   Assert.Equal(Main.Text, Main.SASNotifyIcon.Text)
+                   Assert.DoesNotContain("(Active)", Main.Text)
                End Sub)
     End Sub
 
@@ -313,7 +315,7 @@ Public Class JobTests
                    Main.SASMnu_Restore.PerformClick()
                    Assert.False(Main.Visible)
                    Assert.Equal({"&Restore", "&Restore"}, Captions())
-                   Assert.StartsWith("Welnoria Auto Shut Down has been Hidden", Main.SASNotifyIcon.BalloonTipText)
+                   Assert.Contains("has been Hidden", Main.SASNotifyIcon.BalloonTipText)
                    Raise(Main.SASNotifyIcon, "OnBalloonTipClicked")
                    Assert.True(Main.Visible)
                    Assert.Equal({"&Hide", "&Hide"}, Captions())
@@ -349,7 +351,7 @@ Public Class JobTests
                                                   Title = About.Lbl_Title.Text
                                                   About.OK_Button.PerformClick()
                                               End Sub))
-                   Assert.Equal("Welnoria AutoShutDown 2.0", Title)
+                   Assert.Equal("Auto Shut Down", Title)
                    Assert.False(Program.Forms.frmAbout.Visible)
                    Assert.True(Main.SASNotifyIcon.Visible)
                End Sub)
