@@ -18,7 +18,7 @@ Friend Class Form1
                             MsgBox("Please enter a valid time and try again", MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
                             Exit Sub
                         End If
-                        If CDbl(TxtCount.Text) <= 0 And CmbFunction.Text = "Relative Time" Then
+                        If CmbFunction.Text = "Relative Time" AndAlso CDbl(TxtCount.Text) <= 0 Then
                             MsgBox("Please enter a valid time and try again", MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
                             Exit Sub
                         End If
@@ -313,8 +313,9 @@ Loc2:
         ' shuts down on the third.
         If CmbFunction.Text = "Relative Time" And Val(TxtCount.Text) > 0 Then TxtCount.Text = CStr(Val(TxtCount.Text) - 1)
         If Val(TxtCount.Text) <= 0 And CmbFunction.Text = "Relative Time" Then GoTo ShutDown
-        ' Fixed Time uses the 1000 ms interval, so this comparison runs once a second.
-        If (TimeOfDay = DtTime.Value) And (CmbFunction.Text = "Fixed Time") Then GoTo ShutDown
+        ' Fixed Time uses the 1000 ms interval, so this comparison runs once a second. It takes the
+        ' picker's time of day alone, in whole seconds, as its Value also carries a date.
+        If (TimeOfDay = TimeSerial(Hour(DtTime.Value), Minute(DtTime.Value), Second(DtTime.Value))) And (CmbFunction.Text = "Fixed Time") Then GoTo ShutDown
         If CmbFunction.Text = "Schedule Function" Then GoTo ScheduleFunc
         Exit Sub
 
@@ -359,8 +360,9 @@ Action1:
             ' The next occurrence is written into DateValue before the action runs. ShutDown and
             ' Restart call Application.Exit first, and the FormClosing save then already stores
             ' the advanced date. For example, a Daily slot at 08:00 that fires becomes 08:00 the
-            ' next day.
-            If AValue1.Recurrence = "Daily" Then AValue1.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue1.DateValue)))
+            ' next day. A slot that stays due, as one missed for days does, steps on until its
+            ' next time still to come, so it fires once and not on each start.
+Recur1:     If AValue1.Recurrence = "Daily" Then AValue1.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue1.DateValue)))
             If AValue1.Recurrence = "Weekly" Then AValue1.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue1.DateValue)))
             ' DateAdd with DateInterval.Weekday adds plain days, so this moves the date one
             ' calendar day, weekends included.
@@ -372,6 +374,7 @@ Action1:
             ' For any other Recurrence the slot is emptied. DateValue stays in the past, so the
             ' slot stays due, but its empty Action makes the check fall through from then on.
             If AValue1.Recurrence <> "Yearly" And AValue1.Recurrence <> "Monthly" And AValue1.Recurrence <> "Weekday" And AValue1.Recurrence <> "Weekly" And AValue1.Recurrence <> "Daily" Then AValue1.Action = "" : AValue1.FileName = "" : AValue1.Recurrence = ""
+            If AValue1.Recurrence <> "" And Date.Now >= CDate(AValue1.DateValue) Then GoTo Recur1
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -392,12 +395,13 @@ Action2:
         If AValue2.Action <> "" Then 'Check if there is a stored value at action 2
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
             sttm = AValue2.Action : stfile = AValue2.FileName 'Set variables for performing action
-            If AValue2.Recurrence = "Daily" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue2.DateValue)))
+Recur2:     If AValue2.Recurrence = "Daily" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Weekly" Then AValue2.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Weekday" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Monthly" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Yearly" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence <> "Yearly" And AValue2.Recurrence <> "Monthly" And AValue2.Recurrence <> "Weekday" And AValue2.Recurrence <> "Weekly" And AValue2.Recurrence <> "Daily" Then AValue2.Action = "" : AValue2.FileName = "" : AValue2.Recurrence = ""
+            If AValue2.Recurrence <> "" And Date.Now >= CDate(AValue2.DateValue) Then GoTo Recur2
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -416,12 +420,13 @@ Action3:
         If AValue3.Action <> "" Then 'Check if there is a stored value at action 3
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
             sttm = AValue3.Action : stfile = AValue3.FileName 'Set variables for performing action
-            If AValue3.Recurrence = "Daily" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue3.DateValue)))
+Recur3:     If AValue3.Recurrence = "Daily" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Weekly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Weekday" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Monthly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Yearly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence <> "Yearly" And AValue3.Recurrence <> "Monthly" And AValue3.Recurrence <> "Weekday" And AValue3.Recurrence <> "Weekly" And AValue3.Recurrence <> "Daily" Then AValue3.Action = "" : AValue3.FileName = "" : AValue3.Recurrence = ""
+            If AValue3.Recurrence <> "" And Date.Now >= CDate(AValue3.DateValue) Then GoTo Recur3
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -440,12 +445,13 @@ Action4:
         If AValue4.Action <> "" Then 'Check if there is a stored value at action 4
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
             sttm = AValue4.Action : stfile = AValue4.FileName 'Set variables for performing action
-            If AValue4.Recurrence = "Daily" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue4.DateValue)))
+Recur4:     If AValue4.Recurrence = "Daily" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Weekly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Weekday" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Monthly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Yearly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence <> "Yearly" And AValue4.Recurrence <> "Monthly" And AValue4.Recurrence <> "Weekday" And AValue4.Recurrence <> "Weekly" And AValue4.Recurrence <> "Daily" Then AValue4.Action = "" : AValue4.FileName = "" : AValue4.Recurrence = ""
+            If AValue4.Recurrence <> "" And Date.Now >= CDate(AValue4.DateValue) Then GoTo Recur4
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then
@@ -464,12 +470,13 @@ Action5:
         If AValue5.Action <> "" Then 'Check if there is a stored value at action 5
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
             sttm = AValue5.Action : stfile = AValue5.FileName 'Set variables for performing action
-            If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue5.DateValue)))
+Recur5:     If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Weekly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Weekday" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Monthly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Month, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Yearly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence <> "Yearly" And AValue5.Recurrence <> "Monthly" And AValue5.Recurrence <> "Weekday" And AValue5.Recurrence <> "Weekly" And AValue5.Recurrence <> "Daily" Then AValue5.Action = "" : AValue5.FileName = "" : AValue5.Recurrence = ""
+            If AValue5.Recurrence <> "" And Date.Now >= CDate(AValue5.DateValue) Then GoTo Recur5
             If sttm = "Shut Down" Then
                 GoTo ShutDown
             ElseIf sttm = "Restart" Then

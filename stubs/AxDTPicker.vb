@@ -1,7 +1,7 @@
 ' Stand-in for the ActiveX date/time picker AxMSComCtl2.AxDTPicker (MSCOMCT2.OCX), which needs COM
 ' and is not to be had here. A time picker built on the Windows Forms one, with only the members
-' the program uses: Value reads the chosen time of day in the form TimeOfDay has (date 1 January
-' of year 1, whole seconds), and OcxState is kept but holds no ActiveX state.
+' the program uses: Value holds the date as well as the chosen time, and OcxState is kept but
+' holds no ActiveX state.
 Namespace Global.AxMSComCtl2
     Public Class AxDTPicker
         Inherits System.Windows.Forms.DateTimePicker
@@ -13,13 +13,6 @@ Namespace Global.AxMSComCtl2
         End Sub
 
         Public Property OcxState As System.Windows.Forms.AxHost.State
-
-        Public Shadows ReadOnly Property Value As Date
-            Get
-                Dim Ticks As Long = MyBase.Value.TimeOfDay.Ticks
-                Return New Date(Ticks - Ticks Mod TimeSpan.TicksPerSecond)
-            End Get
-        End Property
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
         End Sub

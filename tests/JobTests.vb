@@ -105,7 +105,13 @@ Public Class JobTests
                    Main.TxtCount.Text = "0"
                    Assert.Equal("Please enter a valid time and try again", Answer(Click, Box("OK")).Single())
                    Assert.False(Main.TMCounter.Enabled)
+                   Main.CmbFunction.Text = "Fixed Time"
+                   Main.TxtCount.Text = ""
+                   Click()
+                   Assert.Equal("De-Activate", Main.CmdSaS(0).Text)
+                   Click()
 
+                   Main.CmbFunction.Text = "Relative Time"
                    Main.TxtCount.Text = "5"
                    Main.Mnu_Activate.PerformClick()
                    Assert.Equal({False, False, False, True}, {Main.TxtCount.Enabled, Main.CmbFunction.Enabled, Main.DtTime.Enabled, Main.TMCounter.Enabled})

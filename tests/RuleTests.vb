@@ -33,7 +33,7 @@ Public Class RuleTests
                    Start()
                    Main.CmbFunction.Text = "Schedule Function"
                    Main.CmdSaS(0).PerformClick()
-                   Dim Fired As Date = Now.Date.AddDays(-1).AddHours(8)
+                   Dim Fired As Date = CDate(CStr(Now.AddDays(-1).AddMinutes(1)))
                    For Each Case1 In {({"Daily", Fired.AddDays(1)}), ({"Weekly", Fired.AddDays(7)}), ({"Weekday", Fired.AddDays(1)}), ({"Monthly", Fired.AddMonths(1)}), ({"Yearly", Fired.AddYears(1)})}
                        Main.AValue1 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired), .Recurrence = Case1(0)}
                        Raise(Main.TMCounter, "OnTick")
@@ -43,11 +43,18 @@ Public Class RuleTests
                    Main.AValue1 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired), .Recurrence = "Once"}
                    Raise(Main.TMCounter, "OnTick")
                    Assert.Equal({"", ""}, {Main.AValue1.Action, Main.AValue1.Recurrence})
+                   Main.AValue2 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired.AddDays(-3)), .Recurrence = "Daily"}
+                   Raise(Main.TMCounter, "OnTick")
+                   Assert.Equal(Fired.AddDays(1), CDate(Main.AValue2.DateValue))
 
                    Main.AValue3 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired), .Recurrence = "Yearly"}
-                   Raise(Main.TMCounter, "OnTick")
-                   Assert.Equal(Fired.AddYears(1), CDate(Main.AValue3.DateValue))
-                   Assert.Equal("Hibernate", Main.AValue3.Action)
+                   Main.AValue4 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired), .Recurrence = "Yearly"}
+                   Main.AValue5 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(Fired), .Recurrence = "Yearly"}
+                   For Tick = 3 To 5
+                       Raise(Main.TMCounter, "OnTick")
+                   Next
+                   Assert.Equal({Fired.AddYears(1), Fired.AddYears(1), Fired.AddYears(1)}, {CDate(Main.AValue3.DateValue), CDate(Main.AValue4.DateValue), CDate(Main.AValue5.DateValue)})
+                   Assert.Equal({"Hibernate", "Hibernate", "Hibernate"}, {Main.AValue3.Action, Main.AValue4.Action, Main.AValue5.Action})
                End Sub)
     End Sub
 
