@@ -285,7 +285,7 @@ Loc2:
     Public Sub MyCMenuHandle_ASD(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim mnuitem As New MenuItem("AutoShutDown")
         Dim eventhandler As New EventHandler(AddressOf Me.MyCMenuHandle_ASD)
-        SASNotifyIcon.ContextMenu.MenuItems.Remove(mnuitem)
+        SASNotifyIcon.ContextMenu.MenuItems.Remove(sender)
     End Sub
 
     Public Sub MyCMenuHandle_About(ByVal sender As Object, ByVal e As System.EventArgs)

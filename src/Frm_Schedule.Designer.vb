@@ -105,7 +105,8 @@ Partial Class Frm_Schedule
         'DT_Date1
         '
         Me.DT_Date1.Enabled = False
-        Me.DT_Date1.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.DT_Date1.CustomFormat = "dd/MM/yy HH:mm:ss"
+        Me.DT_Date1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DT_Date1.Location = New System.Drawing.Point(163, 61)
         Me.DT_Date1.Name = "DT_Date1"
         Me.DT_Date1.Size = New System.Drawing.Size(117, 20)
@@ -115,7 +116,8 @@ Partial Class Frm_Schedule
         'DT_Date2
         '
         Me.DT_Date2.Enabled = False
-        Me.DT_Date2.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.DT_Date2.CustomFormat = "dd/MM/yy HH:mm:ss"
+        Me.DT_Date2.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DT_Date2.Location = New System.Drawing.Point(163, 88)
         Me.DT_Date2.Name = "DT_Date2"
         Me.DT_Date2.Size = New System.Drawing.Size(117, 20)
@@ -125,7 +127,8 @@ Partial Class Frm_Schedule
         'DT_Date3
         '
         Me.DT_Date3.Enabled = False
-        Me.DT_Date3.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.DT_Date3.CustomFormat = "dd/MM/yy HH:mm:ss"
+        Me.DT_Date3.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DT_Date3.Location = New System.Drawing.Point(163, 115)
         Me.DT_Date3.Name = "DT_Date3"
         Me.DT_Date3.Size = New System.Drawing.Size(117, 20)
@@ -135,7 +138,8 @@ Partial Class Frm_Schedule
         'DT_Date4
         '
         Me.DT_Date4.Enabled = False
-        Me.DT_Date4.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.DT_Date4.CustomFormat = "dd/MM/yy HH:mm:ss"
+        Me.DT_Date4.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DT_Date4.Location = New System.Drawing.Point(163, 142)
         Me.DT_Date4.Name = "DT_Date4"
         Me.DT_Date4.Size = New System.Drawing.Size(117, 20)
@@ -145,7 +149,8 @@ Partial Class Frm_Schedule
         'DT_Date5
         '
         Me.DT_Date5.Enabled = False
-        Me.DT_Date5.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.DT_Date5.CustomFormat = "dd/MM/yy HH:mm:ss"
+        Me.DT_Date5.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.DT_Date5.Location = New System.Drawing.Point(163, 169)
         Me.DT_Date5.Name = "DT_Date5"
         Me.DT_Date5.Size = New System.Drawing.Size(117, 20)

@@ -64,7 +64,9 @@ Public Class Frm_Schedule
             ' DeleteValue with False does not throw when "Auto Shut Down" is absent, so closing
             ' with the box unticked more than once is harmless. The value name must match the one
             ' written above.
-            My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("Auto Shut Down", False)
+            Using RunKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                RunKey.DeleteValue("Auto Shut Down", False)
+            End Using
             Asd = "In-Active"
             codeit(Asd, "Code")
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", Asd)

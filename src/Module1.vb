@@ -43,6 +43,7 @@ Module Module1
     Public Declare Function LookupPrivilegeValue Lib "advapi32" Alias "LookupPrivilegeValueA" (ByVal lpSystemName As String, ByVal lpName As String, ByRef lpLuid As LUID) As Integer
     Public Declare Function AdjustTokenPrivileges Lib "advapi32" (ByVal TokenHandle As Integer, ByVal DisableAllPrivileges As Integer, ByRef NewState As TOKEN_PRIVILEGES, ByVal BufferLength As Integer, ByRef PreviousState As TOKEN_PRIVILEGES, ByRef ReturnLength As Integer) As Integer
     Public Declare Sub SetLastError Lib "kernel32" (ByVal dwErrCode As Integer)
+    Public Declare Function CloseHandle Lib "kernel32" (ByVal hObject As Integer) As Integer
 
     Public Const EWX_LogOff = 0
     Public Const EWX_SHUTDOWN = &H1
@@ -107,6 +108,7 @@ Module Module1
         tokPrivs.Attributes = 2
         AdjustTokenPrivileges(hdlTokenHandle, 0, tokPrivs, Len(tokPrivsPrevious), tokPrivsPrevious, lngBufferNeeded)
         If GetLastError() Then MsgBox("AdjustTokenPrivileges error==" & GetLastError())
+        CloseHandle(hdlTokenHandle)
     End Sub
 
     Sub ForceShutdown()

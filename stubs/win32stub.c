@@ -1,10 +1,10 @@
 /* Stand-in for the Windows DLLs kernel32, advapi32 and user32, which Module1 calls through
  * Declare statements and which don't exist under Mono. The program's config maps those DLL names
  * here. Only the calls the program makes: it powers nothing off and shuts nothing down.
- * GetVersion answers as Windows NT does (high bit clear), the token calls succeed,
- * SetLastError/GetLastError keep the last error, and ExitWindowsEx, once the shutdown privilege
- * has been enabled as Windows wants, writes one line naming the flags it got to standard error,
- * or appends it to the file named by ASD_EXITWINDOWS_LOG. */
+ * GetVersion answers as Windows NT does (high bit clear), the token calls and CloseHandle
+ * succeed, SetLastError/GetLastError keep the last error, and ExitWindowsEx, once the shutdown
+ * privilege has been enabled as Windows wants, writes one line naming the flags it got to
+ * standard error, or appends it to the file named by ASD_EXITWINDOWS_LOG. */
 #include <stdio.h>
 #include <stdlib.h>
 
@@ -24,6 +24,8 @@ int OpenProcessToken(int process, int access, int *token)
     *token = 1;
     return 1;
 }
+
+int CloseHandle(int handle) { return 1; }
 
 int LookupPrivilegeValueA(const char *system, const char *name, LUID *luid)
 {
