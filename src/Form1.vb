@@ -125,13 +125,13 @@ Friend Class Form1
     End Sub
 
     Private Sub Form1_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim tmodel As Integer = GetVersion()
-        ' When the high bit of the GetVersion result is clear, glngWhichWindows32 is 1. Otherwise
-        ' it is 0.
-        If (tmodel And &H80000000) = 0 Then
-            glngWhichWindows32 = 1
+        Dim WindowsVersion As Integer = GetVersion()
+        ' When the high bit of the GetVersion result is clear, glngWhichWindows32 is mlngWindowsNT.
+        ' Otherwise it is mlngWindows95.
+        If (WindowsVersion And &H80000000) = 0 Then
+            glngWhichWindows32 = mlngWindowsNT
         Else
-            glngWhichWindows32 = 0
+            glngWhichWindows32 = mlngWindows95
         End If
 
         'Check license validity
