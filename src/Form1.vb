@@ -293,8 +293,8 @@ Loc2:
     End Sub
 
     Private Sub TMCounter_Tick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TMCounter.Tick
-        Dim MMCK As Integer, sttm As String, stfile As String
-        Dim Process2 As New Process()
+        Dim SlotAction As String, SlotFile As String
+        Dim ProgramProcess As New Process()
         'Checks if there are any notifications at each tick
 
         If Reminder.ReminderTime <> "" And ReminderActive = "" Then
@@ -327,13 +327,13 @@ Restart:    Application.Exit() : ForceRestart() : Exit Sub
 ' request. The menu Hibernate and Suspend items pass False.
 Hibernate:  Application.SetSuspendState(PowerState.Hibernate, True, False) : Exit Sub
 ' An empty FileName has nothing to start, so the tick ends quietly.
-Runprogram: If stfile = "" Then Exit Sub
+Runprogram: If SlotFile = "" Then Exit Sub
         Try
-            Process2.StartInfo.FileName = stfile
-            Process2.StartInfo.CreateNoWindow = False
-            Process2.Start()
+            ProgramProcess.StartInfo.FileName = SlotFile
+            ProgramProcess.StartInfo.CreateNoWindow = False
+            ProgramProcess.Start()
         Catch ex As Exception
-            MMCK = MsgBox("Unable to complete action. Please check that the file exist and it is a document, web address, media or program file." & vbLf & "FileName: " & stfile, MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
+            MsgBox("Unable to complete action. Please check that the file exist and it is a document, web address, media or program file." & vbLf & "FileName: " & SlotFile, MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
         End Try
         Exit Sub
 ' ShowDialog blocks this handler, but the message loop keeps running, so further ticks can still
@@ -356,7 +356,7 @@ Action1:
             ' Leaving here does not advance DateValue, so the slot stays due and is retried on
             ' each tick until ReminderActive is empty again.
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
-            sttm = AValue1.Action : stfile = AValue1.FileName 'Set variables for performing action
+            SlotAction = AValue1.Action : SlotFile = AValue1.FileName 'Set variables for performing action
             ' The next occurrence is written into DateValue before the action runs. ShutDown and
             ' Restart call Application.Exit first, and the FormClosing save then already stores
             ' the advanced date. For example, a Daily slot at 08:00 that fires becomes 08:00 the
@@ -375,17 +375,17 @@ Recur1:     If AValue1.Recurrence = "Daily" Then AValue1.DateValue = CStr(DateAd
             ' slot stays due, but its empty Action makes the check fall through from then on.
             If AValue1.Recurrence <> "Yearly" And AValue1.Recurrence <> "Monthly" And AValue1.Recurrence <> "Weekday" And AValue1.Recurrence <> "Weekly" And AValue1.Recurrence <> "Daily" Then AValue1.Action = "" : AValue1.FileName = "" : AValue1.Recurrence = ""
             If AValue1.Recurrence <> "" And Date.Now >= CDate(AValue1.DateValue) Then GoTo Recur1
-            If sttm = "Shut Down" Then
+            If SlotAction = "Shut Down" Then
                 GoTo ShutDown
-            ElseIf sttm = "Restart" Then
+            ElseIf SlotAction = "Restart" Then
                 GoTo Restart
-            ElseIf sttm = "Hibernate" Then
+            ElseIf SlotAction = "Hibernate" Then
                 GoTo Hibernate
-            ElseIf sttm = "Run Program" Then
+            ElseIf SlotAction = "Run Program" Then
                 GoTo Runprogram
-            ElseIf sttm = "Reminder" Then
+            ElseIf SlotAction = "Reminder" Then
                 ' For Reminder slots, FileName holds the reminder text, not a path.
-                ReminderText = stfile : GoTo Reminderad
+                ReminderText = SlotFile : GoTo Reminderad
             End If
         Else
             GoTo Check2
@@ -394,7 +394,7 @@ Action2:
         ' Slot 2 follows the same steps as slot 1.
         If AValue2.Action <> "" Then 'Check if there is a stored value at action 2
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
-            sttm = AValue2.Action : stfile = AValue2.FileName 'Set variables for performing action
+            SlotAction = AValue2.Action : SlotFile = AValue2.FileName 'Set variables for performing action
 Recur2:     If AValue2.Recurrence = "Daily" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Weekly" Then AValue2.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence = "Weekday" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue2.DateValue)))
@@ -402,16 +402,16 @@ Recur2:     If AValue2.Recurrence = "Daily" Then AValue2.DateValue = CStr(DateAd
             If AValue2.Recurrence = "Yearly" Then AValue2.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue2.DateValue)))
             If AValue2.Recurrence <> "Yearly" And AValue2.Recurrence <> "Monthly" And AValue2.Recurrence <> "Weekday" And AValue2.Recurrence <> "Weekly" And AValue2.Recurrence <> "Daily" Then AValue2.Action = "" : AValue2.FileName = "" : AValue2.Recurrence = ""
             If AValue2.Recurrence <> "" And Date.Now >= CDate(AValue2.DateValue) Then GoTo Recur2
-            If sttm = "Shut Down" Then
+            If SlotAction = "Shut Down" Then
                 GoTo ShutDown
-            ElseIf sttm = "Restart" Then
+            ElseIf SlotAction = "Restart" Then
                 GoTo Restart
-            ElseIf sttm = "Hibernate" Then
+            ElseIf SlotAction = "Hibernate" Then
                 GoTo Hibernate
-            ElseIf sttm = "Run Program" Then
+            ElseIf SlotAction = "Run Program" Then
                 GoTo Runprogram
-            ElseIf sttm = "Reminder" Then
-                ReminderText = stfile : GoTo Reminderad
+            ElseIf SlotAction = "Reminder" Then
+                ReminderText = SlotFile : GoTo Reminderad
             End If
         Else
             GoTo Check3
@@ -419,7 +419,7 @@ Recur2:     If AValue2.Recurrence = "Daily" Then AValue2.DateValue = CStr(DateAd
 Action3:
         If AValue3.Action <> "" Then 'Check if there is a stored value at action 3
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
-            sttm = AValue3.Action : stfile = AValue3.FileName 'Set variables for performing action
+            SlotAction = AValue3.Action : SlotFile = AValue3.FileName 'Set variables for performing action
 Recur3:     If AValue3.Recurrence = "Daily" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Weekly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence = "Weekday" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue3.DateValue)))
@@ -427,16 +427,16 @@ Recur3:     If AValue3.Recurrence = "Daily" Then AValue3.DateValue = CStr(DateAd
             If AValue3.Recurrence = "Yearly" Then AValue3.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue3.DateValue)))
             If AValue3.Recurrence <> "Yearly" And AValue3.Recurrence <> "Monthly" And AValue3.Recurrence <> "Weekday" And AValue3.Recurrence <> "Weekly" And AValue3.Recurrence <> "Daily" Then AValue3.Action = "" : AValue3.FileName = "" : AValue3.Recurrence = ""
             If AValue3.Recurrence <> "" And Date.Now >= CDate(AValue3.DateValue) Then GoTo Recur3
-            If sttm = "Shut Down" Then
+            If SlotAction = "Shut Down" Then
                 GoTo ShutDown
-            ElseIf sttm = "Restart" Then
+            ElseIf SlotAction = "Restart" Then
                 GoTo Restart
-            ElseIf sttm = "Hibernate" Then
+            ElseIf SlotAction = "Hibernate" Then
                 GoTo Hibernate
-            ElseIf sttm = "Run Program" Then
+            ElseIf SlotAction = "Run Program" Then
                 GoTo Runprogram
-            ElseIf sttm = "Reminder" Then
-                ReminderText = stfile : GoTo Reminderad
+            ElseIf SlotAction = "Reminder" Then
+                ReminderText = SlotFile : GoTo Reminderad
             End If
         Else
             GoTo Check4
@@ -444,7 +444,7 @@ Recur3:     If AValue3.Recurrence = "Daily" Then AValue3.DateValue = CStr(DateAd
 Action4:
         If AValue4.Action <> "" Then 'Check if there is a stored value at action 4
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
-            sttm = AValue4.Action : stfile = AValue4.FileName 'Set variables for performing action
+            SlotAction = AValue4.Action : SlotFile = AValue4.FileName 'Set variables for performing action
 Recur4:     If AValue4.Recurrence = "Daily" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Weekly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence = "Weekday" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue4.DateValue)))
@@ -452,16 +452,16 @@ Recur4:     If AValue4.Recurrence = "Daily" Then AValue4.DateValue = CStr(DateAd
             If AValue4.Recurrence = "Yearly" Then AValue4.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue4.DateValue)))
             If AValue4.Recurrence <> "Yearly" And AValue4.Recurrence <> "Monthly" And AValue4.Recurrence <> "Weekday" And AValue4.Recurrence <> "Weekly" And AValue4.Recurrence <> "Daily" Then AValue4.Action = "" : AValue4.FileName = "" : AValue4.Recurrence = ""
             If AValue4.Recurrence <> "" And Date.Now >= CDate(AValue4.DateValue) Then GoTo Recur4
-            If sttm = "Shut Down" Then
+            If SlotAction = "Shut Down" Then
                 GoTo ShutDown
-            ElseIf sttm = "Restart" Then
+            ElseIf SlotAction = "Restart" Then
                 GoTo Restart
-            ElseIf sttm = "Hibernate" Then
+            ElseIf SlotAction = "Hibernate" Then
                 GoTo Hibernate
-            ElseIf sttm = "Run Program" Then
+            ElseIf SlotAction = "Run Program" Then
                 GoTo Runprogram
-            ElseIf sttm = "Reminder" Then
-                ReminderText = stfile : GoTo Reminderad
+            ElseIf SlotAction = "Reminder" Then
+                ReminderText = SlotFile : GoTo Reminderad
             End If
         Else
             GoTo Check5
@@ -469,7 +469,7 @@ Recur4:     If AValue4.Recurrence = "Daily" Then AValue4.DateValue = CStr(DateAd
 Action5:
         If AValue5.Action <> "" Then 'Check if there is a stored value at action 5
             If ReminderActive <> "" Then Exit Sub 'Check if a reminder is already active
-            sttm = AValue5.Action : stfile = AValue5.FileName 'Set variables for performing action
+            SlotAction = AValue5.Action : SlotFile = AValue5.FileName 'Set variables for performing action
 Recur5:     If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Day, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Weekly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.WeekOfYear, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence = "Weekday" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Weekday, 1, CDate(AValue5.DateValue)))
@@ -477,16 +477,16 @@ Recur5:     If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAd
             If AValue5.Recurrence = "Yearly" Then AValue5.DateValue = CStr(DateAdd(DateInterval.Year, 1, CDate(AValue5.DateValue)))
             If AValue5.Recurrence <> "Yearly" And AValue5.Recurrence <> "Monthly" And AValue5.Recurrence <> "Weekday" And AValue5.Recurrence <> "Weekly" And AValue5.Recurrence <> "Daily" Then AValue5.Action = "" : AValue5.FileName = "" : AValue5.Recurrence = ""
             If AValue5.Recurrence <> "" And Date.Now >= CDate(AValue5.DateValue) Then GoTo Recur5
-            If sttm = "Shut Down" Then
+            If SlotAction = "Shut Down" Then
                 GoTo ShutDown
-            ElseIf sttm = "Restart" Then
+            ElseIf SlotAction = "Restart" Then
                 GoTo Restart
-            ElseIf sttm = "Hibernate" Then
+            ElseIf SlotAction = "Hibernate" Then
                 GoTo Hibernate
-            ElseIf sttm = "Run Program" Then
+            ElseIf SlotAction = "Run Program" Then
                 GoTo Runprogram
-            ElseIf sttm = "Reminder" Then
-                ReminderText = stfile : GoTo Reminderad
+            ElseIf SlotAction = "Reminder" Then
+                ReminderText = SlotFile : GoTo Reminderad
             End If
         End If
     End Sub
