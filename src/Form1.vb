@@ -283,8 +283,6 @@ Loc2:
     End Sub
 
     Public Sub MyCMenuHandle_ASD(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim mnuitem As New MenuItem("AutoShutDown")
-        Dim eventhandler As New EventHandler(AddressOf Me.MyCMenuHandle_ASD)
         SASNotifyIcon.ContextMenu.MenuItems.Remove(sender)
     End Sub
 
@@ -705,25 +703,23 @@ EventExitSub:
     End Sub
 
     Private Sub SASMnu_Read_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_Read.Click
-        Dim Process2 As New Process()
-        Dim MMck As String
-        Dim startfrom As String
-        startfrom = Application.StartupPath
+        Dim HelpProcess As New Process()
+        Dim Answer As MsgBoxResult
         Try
             ' The help file is looked for beside the executable. The web page is offered only when
             ' starting it fails.
-            Process2.StartInfo.FileName = startfrom & "\HelpFile.htm"
-            Process2.Start()
+            HelpProcess.StartInfo.FileName = Application.StartupPath & "\HelpFile.htm"
+            HelpProcess.Start()
         Catch
             Try
-                MMck = MsgBox("Unable to find the help file." & vbLf & "Do you want to open the web version?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
-                If MMck = MsgBoxResult.Yes Then
+                Answer = MsgBox("Unable to find the help file." & vbLf & "Do you want to open the web version?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
+                If Answer = MsgBoxResult.Yes Then
                     Process.Start("www.welnoria.co.uk/ASD20ReadMe.htm")
                 Else
                     Exit Sub
                 End If
             Catch
-                Dim MMck2 As Object = MsgBox("Unable to open the web page", MsgBoxStyle.Question, "Welnoria AutoShutDown 2.0")
+                MsgBox("Unable to open the web page", MsgBoxStyle.Question, "Welnoria AutoShutDown 2.0")
                 Exit Sub
             End Try
         End Try
