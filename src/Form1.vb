@@ -67,52 +67,52 @@ Friend Class Form1
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Save to registry
-        Dim Dvalue As Date, svalue As Object, myaccessx As Object, myfilex As Object, myrecurx As Object
+        Dim SlotDate As Date, StoredDate As String, StoredAction As String, StoredFile As String, StoredRecurrence As String
         ' DateValue is converted to Date here. An empty or unparseable string fails, which is why
         ' Load and closeall fill empty dates with Now.
-        Dvalue = AValue1.DateValue
-        svalue = Dvalue : myaccessx = AValue1.Action : myfilex = AValue1.FileName : myrecurx = AValue1.Recurrence
+        SlotDate = AValue1.DateValue
+        StoredDate = SlotDate : StoredAction = AValue1.Action : StoredFile = AValue1.FileName : StoredRecurrence = AValue1.Recurrence
         ' Each value passes through codeit with "Code" before it is written. Load reads the same
         ' value names back and applies "Decode".
-        codeit(svalue, "Code") : codeit(myaccessx, "Code") : codeit(myfilex, "Code") : codeit(myrecurx, "Code")
+        codeit(StoredDate, "Code") : codeit(StoredAction, "Code") : codeit(StoredFile, "Code") : codeit(StoredRecurrence, "Code")
         ' Each slot has its own subkey, ending 11, 22, 33, 44 or 55. Within it, value names differ
         ' only in the fourth character: a holds Action, b the date, c FileName and d Recurrence.
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58a871478e856b86b85}", myaccessx)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58b871478e856b86b85}", svalue)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58c871478e856b86b85}", myfilex)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58d871478e856b86b85}", myrecurx)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58a871478e856b86b85}", StoredAction)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58b871478e856b86b85}", StoredDate)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58c871478e856b86b85}", StoredFile)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c11}", "{58d871478e856b86b85}", StoredRecurrence)
 
-        Dvalue = AValue2.DateValue
-        svalue = Dvalue : myaccessx = AValue2.Action : myfilex = AValue2.FileName : myrecurx = AValue2.Recurrence
-        codeit(svalue, "Code") : codeit(myaccessx, "Code") : codeit(myfilex, "Code") : codeit(myrecurx, "Code")
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58a871478e856b86b85}", myaccessx)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58b871478e856b86b85}", svalue)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58c871478e856b86b85}", myfilex)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58d871478e856b86b85}", myrecurx)
+        SlotDate = AValue2.DateValue
+        StoredDate = SlotDate : StoredAction = AValue2.Action : StoredFile = AValue2.FileName : StoredRecurrence = AValue2.Recurrence
+        codeit(StoredDate, "Code") : codeit(StoredAction, "Code") : codeit(StoredFile, "Code") : codeit(StoredRecurrence, "Code")
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58a871478e856b86b85}", StoredAction)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58b871478e856b86b85}", StoredDate)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58c871478e856b86b85}", StoredFile)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c22}", "{58d871478e856b86b85}", StoredRecurrence)
 
-        Dvalue = AValue3.DateValue
-        svalue = Dvalue : myaccessx = AValue3.Action : myfilex = AValue3.FileName : myrecurx = AValue3.Recurrence
-        codeit(svalue, "Code") : codeit(myaccessx, "Code") : codeit(myfilex, "Code") : codeit(myrecurx, "Code")
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58a871478e856b86b85}", myaccessx)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58b871478e856b86b85}", svalue)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58c871478e856b86b85}", myfilex)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58d871478e856b86b85}", myrecurx)
+        SlotDate = AValue3.DateValue
+        StoredDate = SlotDate : StoredAction = AValue3.Action : StoredFile = AValue3.FileName : StoredRecurrence = AValue3.Recurrence
+        codeit(StoredDate, "Code") : codeit(StoredAction, "Code") : codeit(StoredFile, "Code") : codeit(StoredRecurrence, "Code")
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58a871478e856b86b85}", StoredAction)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58b871478e856b86b85}", StoredDate)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58c871478e856b86b85}", StoredFile)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c33}", "{58d871478e856b86b85}", StoredRecurrence)
 
-        Dvalue = AValue4.DateValue
-        svalue = Dvalue : myaccessx = AValue4.Action : myfilex = AValue4.FileName : myrecurx = AValue4.Recurrence
-        codeit(svalue, "Code") : codeit(myaccessx, "Code") : codeit(myfilex, "Code") : codeit(myrecurx, "Code")
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58a871478e856b86b85}", myaccessx)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58b871478e856b86b85}", svalue)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58c871478e856b86b85}", myfilex)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58d871478e856b86b85}", myrecurx)
+        SlotDate = AValue4.DateValue
+        StoredDate = SlotDate : StoredAction = AValue4.Action : StoredFile = AValue4.FileName : StoredRecurrence = AValue4.Recurrence
+        codeit(StoredDate, "Code") : codeit(StoredAction, "Code") : codeit(StoredFile, "Code") : codeit(StoredRecurrence, "Code")
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58a871478e856b86b85}", StoredAction)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58b871478e856b86b85}", StoredDate)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58c871478e856b86b85}", StoredFile)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c44}", "{58d871478e856b86b85}", StoredRecurrence)
 
-        Dvalue = AValue5.DateValue
-        svalue = Dvalue : myaccessx = AValue5.Action : myfilex = AValue5.FileName : myrecurx = AValue5.Recurrence
-        codeit(svalue, "Code") : codeit(myaccessx, "Code") : codeit(myfilex, "Code") : codeit(myrecurx, "Code")
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58a871478e856b86b85}", myaccessx)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58b871478e856b86b85}", svalue)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58c871478e856b86b85}", myfilex)
-        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58d871478e856b86b85}", myrecurx)
+        SlotDate = AValue5.DateValue
+        StoredDate = SlotDate : StoredAction = AValue5.Action : StoredFile = AValue5.FileName : StoredRecurrence = AValue5.Recurrence
+        codeit(StoredDate, "Code") : codeit(StoredAction, "Code") : codeit(StoredFile, "Code") : codeit(StoredRecurrence, "Code")
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58a871478e856b86b85}", StoredAction)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58b871478e856b86b85}", StoredDate)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58c871478e856b86b85}", StoredFile)
+        My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c55}", "{58d871478e856b86b85}", StoredRecurrence)
 
         ' The reminder time and text share a subkey with the license values. Load reads them back
         ' under the same names.
@@ -199,7 +199,7 @@ closeall:       If AValue1.DateValue = "" Then AValue1.DateValue = CStr(Now())
         End If
 
 Programmek:
-        Dim myaccesx As String = ""
+        Dim StartupState As String = ""
         Me.Show()
         Me.Refresh()
         CmbFunction.Items.Clear()
@@ -210,13 +210,13 @@ Programmek:
         CmbFunction.Items.Add("Schedule Function")
 
         'Retrieve last value from registry
-        myaccesx = CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", myaccesx))
-        codeit(myaccesx, "Decode")
+        StartupState = CStr(Registry.GetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", StartupState))
+        codeit(StartupState, "Decode")
         ' Only "Active" changes anything. Every other stored value, including "In-Active" and
         ' empty, reaches the same point with no action.
-        If myaccesx = "In-Active" Then  'Keep Last Value
+        If StartupState = "In-Active" Then  'Keep Last Value
             GoTo Loc1
-        ElseIf myaccesx = "Active" Then 'Activate TMCounter
+        ElseIf StartupState = "Active" Then 'Activate TMCounter
             CmbFunction.Text = "Schedule Function"
             Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide)) 'A Hide inside Load is undone by the Show that raised it
             ' The button still reads "Activate" from the designer, so this call switches the timer

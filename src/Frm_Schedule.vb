@@ -6,7 +6,7 @@ Public Class Frm_Schedule
     ''' them.
     ''' </summary>
     Private Sub Frm_Schedule_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Dim Asd As Object = ""
+        Dim StartupState As String = ""
         If Me.Mnu_Set.Enabled Then
             Dim Pm As String = MsgBox("Your Actions have not been set. If you close now, you will loose all modification. Do you want to close this form?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
             If Pm = vbYes Then
@@ -54,11 +54,11 @@ Public Class Frm_Schedule
 
         If Me.Check_Load.Checked = True Then
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run", "Auto Shut Down", Executable)
-            Asd = "Active"
-            codeit(Asd, "Code")
+            StartupState = "Active"
+            codeit(StartupState, "Code")
             ' The state is stored twice: an encoded text form under one value name and a plain 1
             ' or 0 under another. Load reads only the 1 or 0 value.
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", Asd)
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", StartupState)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478f856b86b85}", 1) 'Value of 1 denotes active
         Else
             ' DeleteValue with False does not throw when "Auto Shut Down" is absent, so closing
@@ -67,9 +67,9 @@ Public Class Frm_Schedule
             Using RunKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
                 RunKey.DeleteValue("Auto Shut Down", False)
             End Using
-            Asd = "In-Active"
-            codeit(Asd, "Code")
-            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", Asd)
+            StartupState = "In-Active"
+            codeit(StartupState, "Code")
+            My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478e856b86b85}", StartupState)
             My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478f856b86b85}", 0) 'Value of 0 denotes In-Active
 
         End If
