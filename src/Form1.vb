@@ -496,7 +496,7 @@ Recur5:     If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAd
     Private Sub TxtCount_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles TxtCount.Validating
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim temptime As Integer
-        On Error GoTo err_Renamed
+        On Error GoTo CountError
         temptime = TxtCount.Text
         ' The Integer conversion rounds, so "0.4" becomes 0 and is rejected, while "1.4" is
         ' accepted as 1.
@@ -505,7 +505,7 @@ Recur5:     If AValue5.Recurrence = "Daily" Then AValue5.DateValue = CStr(DateAd
             Cancel = True
         End If
         GoTo EventExitSub
-err_Renamed:
+CountError:
         If Err.Number = 13 Then
             MsgBox("Wrong data type. Please make sure the value entered is a number and try again", MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
             Cancel = True
@@ -560,7 +560,7 @@ EventExitSub:
     ''' Both menu captions switch between Hide and Restore together, so the tray menu and main menu
     ''' stay in step.
     ''' </summary>
-    Private Sub Mnu_Restore_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Restore.Click
+    Private Sub Mnu_Restore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Restore.Click
         If Me.Visible Then ' Restore Window
             Me.Hide()
             SASNotifyIcon.BalloonTipIcon = ToolTipIcon.Info
@@ -591,13 +591,13 @@ EventExitSub:
         SASNotifyIcon.Visible = True
     End Sub
 
-    Private Sub Mnu_About_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_About.Click
+    Private Sub Mnu_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_About.Click
         SASNotifyIcon.Visible = False
         frmAbout.ShowDialog(Me)
         SASNotifyIcon.Visible = True
     End Sub
 
-    Private Sub Mnu_Exit_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Exit.Click
+    Private Sub Mnu_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Mnu_Exit.Click
         Application.Exit()
     End Sub
 
@@ -664,7 +664,7 @@ EventExitSub:
     End Sub
 
     Private Sub SASMnu_Restore_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_Restore.Click
-        Mnu_Restore_Click_1(Mnu_Restore, New System.EventArgs)
+        Mnu_Restore_Click(Mnu_Restore, New System.EventArgs)
     End Sub
 
     Private Sub SASMnu_Schedule_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_Schedule.Click
@@ -672,7 +672,7 @@ EventExitSub:
     End Sub
 
     Private Sub SASMnu_About_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_About.Click
-        Mnu_About_Click_1(Mnu_About, New System.EventArgs)
+        Mnu_About_Click(Mnu_About, New System.EventArgs)
     End Sub
 
     Private Sub SASMnu_Register_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_Register.Click
@@ -680,7 +680,7 @@ EventExitSub:
     End Sub
 
     Private Sub SASMnu_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SASMnu_Exit.Click
-        Mnu_Exit_Click_1(Mnu_Exit, New System.EventArgs)
+        Mnu_Exit_Click(Mnu_Exit, New System.EventArgs)
     End Sub
 
     Private Sub MnuC_Shutdown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuC_Shutdown.Click

@@ -90,7 +90,7 @@ Public Class Frm_Schedule
     ''' Reads the startup flag, fills both lists for all five rows, then shows Form1's current
     ''' values for each slot.
     ''' </summary>
-    Private Sub Frm_Schedule_Load_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Frm_Schedule_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Registry.GetValue returns the default 0 when the value is missing and Nothing when the
         ' key is missing, which converts to 0. Either way the box starts unticked.
         Dim Check_Value As Integer = My.Computer.Registry.GetValue("HKEY_CURRENT_USER\Software\{4924573840827465860767}\{0228e555-4f9c-4e35-a3ec-b109a192b4c2}", "{58a871478f856b86b85}", 0)
@@ -206,11 +206,11 @@ Public Class Frm_Schedule
         Me.Cmb_Rec5.Text = Form1.AValue5.Recurrence
     End Sub
 
-    Private Sub DT_Date_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DT_Date4.ValueChanged
+    Private Sub DT_Date4_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DT_Date4.ValueChanged
 
     End Sub
 
-    Private Sub TextBox2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txt_File2.TextChanged
+    Private Sub Txt_File2_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Txt_File2.TextChanged
 
     End Sub
 
