@@ -8,8 +8,8 @@ Public Class Frm_Schedule
     Private Sub Frm_Schedule_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim StartupState As String = ""
         If Me.Mnu_Set.Enabled Then
-            Dim Pm As String = MsgBox("Your Actions have not been set. If you close now, you will loose all modification. Do you want to close this form?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
-            If Pm = vbYes Then
+            Dim Answer As MsgBoxResult = MsgBox("Your Actions have not been set. If you close now, you will loose all modification. Do you want to close this form?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
+            If Answer = vbYes Then
             Else
                 e.Cancel = True
                 Exit Sub
@@ -100,74 +100,74 @@ Public Class Frm_Schedule
             Check_Load.Checked = False
         End If
 
-        ' VB array bounds are inclusive, so Values(5) holds six entries, indices 0 to 5.
-        Dim Values(5) As String
-        Dim Values2(5) As String
+        ' VB array bounds are inclusive, so ActionNames(5) holds six entries, indices 0 to 5.
+        Dim ActionNames(5) As String
+        Dim RecurrenceNames(5) As String
 
         ' The empty first entry lets a row have no action. The handlers and Mnu_Set_Click treat
         ' empty text as an unused slot.
-        Values(0) = ""
-        Values(1) = "Shut Down"
-        Values(2) = "Restart"
-        Values(3) = "Hibernate"
-        Values(4) = "Run Program"
-        Values(5) = "Reminder"
+        ActionNames(0) = ""
+        ActionNames(1) = "Shut Down"
+        ActionNames(2) = "Restart"
+        ActionNames(3) = "Hibernate"
+        ActionNames(4) = "Run Program"
+        ActionNames(5) = "Reminder"
 
-        Values2(0) = "Once"
-        Values2(1) = "Daily"
-        Values2(2) = "Weekly"
-        Values2(3) = "Weekday"
-        Values2(4) = "Monthly"
-        Values2(5) = "Yearly"
+        RecurrenceNames(0) = "Once"
+        RecurrenceNames(1) = "Daily"
+        RecurrenceNames(2) = "Weekly"
+        RecurrenceNames(3) = "Weekday"
+        RecurrenceNames(4) = "Monthly"
+        RecurrenceNames(5) = "Yearly"
 
         With Me.Cmb_Rec1.Items
             .Clear()
-            .AddRange(Values2)
+            .AddRange(RecurrenceNames)
         End With
 
         With Me.Cmb_Rec2.Items
             .Clear()
-            .AddRange(Values2)
+            .AddRange(RecurrenceNames)
         End With
 
         With Me.Cmb_Rec3.Items
             .Clear()
-            .AddRange(Values2)
+            .AddRange(RecurrenceNames)
         End With
 
         With Me.Cmb_Rec4.Items
             .Clear()
-            .AddRange(Values2)
+            .AddRange(RecurrenceNames)
         End With
 
         With Me.Cmb_Rec5.Items
             .Clear()
-            .AddRange(Values2)
+            .AddRange(RecurrenceNames)
         End With
 
         With Me.Cmb_Action1.Items
             .Clear()
-            .AddRange(Values)
+            .AddRange(ActionNames)
         End With
 
         With Me.Cmb_Action2.Items
             .Clear()
-            .AddRange(Values)
+            .AddRange(ActionNames)
         End With
 
         With Me.Cmb_Action3.Items
             .Clear()
-            .AddRange(Values)
+            .AddRange(ActionNames)
         End With
 
         With Me.Cmb_Action4.Items
             .Clear()
-            .AddRange(Values)
+            .AddRange(ActionNames)
         End With
 
         With Me.Cmb_Action5.Items
             .Clear()
-            .AddRange(Values)
+            .AddRange(ActionNames)
         End With
 
         ' Default recurrence, replaced below by each slot's stored value.

@@ -31,7 +31,7 @@ Public Class Reminder
     End Sub
 
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
-        Dim response As Double = 1
+        Dim response As MsgBoxResult
         ' Answering No keeps any pending snooze. The dialog closes either way.
         Me.DialogResult = DialogResult.OK
         response = MsgBox("All Reminders will be cancelled. If you need to keep a previous reminder, click 'No'. Do you want to continue", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Welnoria AutoShutDown 2.0")
@@ -43,7 +43,7 @@ Public Class Reminder
     End Sub
 
     Private Sub Cmd_Snooze_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cmd_Snooze.Click
-        Dim response As Double = 1
+        Dim response As MsgBoxResult
         If Cmb_Snooze.Text = "" Then
             MsgBox("Please select a snooze interval", MsgBoxStyle.OkOnly Or MsgBoxStyle.Information, "Welnoria AutoShutDown 2.0")
             Exit Sub
