@@ -4,7 +4,7 @@ Imports ASD20
 Imports Microsoft.Win32
 Imports Program = ASD20.My.MyProject
 
-''' <summary>One test for each job of the program, J1 to J18, through its own forms.</summary>
+''' <summary>One test for each job of the program, through its own forms.</summary>
 Public Class JobTests
     Private Const RunKey As String = "HKEY_CURRENT_USER\SOFTWARE\Microsoft\Windows\CurrentVersion\Run"
 
@@ -18,7 +18,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J1_StartsWithModesAndStoresTheExpiryDate()
+    Public Sub StartsWithModesAndStoresTheExpiryDate()
         Ui.Run(Sub()
                    Start()
                    Assert.True(Main.Visible)
@@ -30,7 +30,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J2_ExpiredTrialExitsUnlessRegistered()
+    Public Sub ExpiredTrialExitsUnlessRegistered()
         Ui.Run(Sub()
                    Dim Expired As String = CStr(Today.AddDays(-1))
                    codeit(Expired, "Code")
@@ -49,7 +49,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J3_RegistrationShowsTheCodeAndRefusesWrongKeys()
+    Public Sub RegistrationShowsTheCodeAndRefusesWrongKeys()
         Ui.Run(Sub()
                    Start()
                    Dim Code As String = ""
@@ -78,7 +78,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J4_EachModeUnlocksItsInputAndSetsTheTick()
+    Public Sub EachModeUnlocksItsInputAndSetsTheTick()
         Ui.Run(Sub()
                    Start()
                    Main.CmbFunction.Text = "Fixed Time"
@@ -94,7 +94,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J5_ActivateChecksTheInputsLocksThemAndDeActivateKeepsTheMinutes()
+    Public Sub ActivateChecksTheInputsLocksThemAndDeActivateKeepsTheMinutes()
         Ui.Run(Sub()
                    Start()
                    Dim Click As Action = Sub() Main.CmdSaS(0).PerformClick()
@@ -130,7 +130,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J6_MinutesBoxRejectsTextZeroAndTooLarge()
+    Public Sub MinutesBoxRejectsTextZeroAndTooLarge()
         Ui.Run(Sub()
                    Start()
                    Main.CmbFunction.Text = "Relative Time"
@@ -148,7 +148,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J7_CountDownShutsDownAtZero()
+    Public Sub CountDownShutsDownAtZero()
         Ui.Run(Sub()
                    Dim Program1 As Form1 = Start()
                    Main.CmbFunction.Text = "Relative Time"
@@ -165,7 +165,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J8_FixedTimeShutsDownAtThePickersTime()
+    Public Sub FixedTimeShutsDownAtThePickersTime()
         Ui.Run(Sub()
                    Dim Program1 As Form1 = Start()
                    Activate("Fixed Time")
@@ -185,7 +185,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J9_ScheduleIsEditedSetStoredAndRemindsToActivate()
+    Public Sub ScheduleIsEditedSetStoredAndRemindsToActivate()
         Ui.Run(Sub()
                    Start()
                    Main.CmbFunction.Text = "Schedule Function"
@@ -226,7 +226,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J10_ScheduleFiresTheFirstDueSlotEachTick()
+    Public Sub ScheduleFiresTheFirstDueSlotEachTick()
         Ui.Run(Sub()
                    Dim Program1 As Form1 = Start()
                    Dim Marker As String = Path.GetTempFileName()
@@ -256,7 +256,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J11_ReminderSnoozesComesBackAndIsDismissed()
+    Public Sub ReminderSnoozesComesBackAndIsDismissed()
         Ui.Run(Sub()
                    Start()
                    Dim Reminder1 As Reminder = Program.Forms.Reminder
@@ -303,7 +303,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J12_StatusListsTheSlotsAndItsClickOpensTheSchedule()
+    Public Sub StatusListsTheSlotsAndItsClickOpensTheSchedule()
         Ui.Run(Sub()
                    Start()
                    Main.AValue3 = New Form1.Avalue With {.Action = "Hibernate", .DateValue = CStr(#1/2/2030 7:30:00 AM#), .Recurrence = "Weekly"}
@@ -314,7 +314,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J13_HideAndRestoreSwitchBothCaptions()
+    Public Sub HideAndRestoreSwitchBothCaptions()
         Ui.Run(Sub()
                    Start()
                    Dim Captions As Func(Of String()) = Function() {Main.Mnu_Restore.Text, Main.SASMnu_Restore.Text}
@@ -337,7 +337,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J14_QuickRestartExitsAndAsksToReboot()
+    Public Sub QuickRestartExitsAndAsksToReboot()
         Ui.Run(Sub()
                    Dim Program1 As Form1 = Start()
                    Main.MnuC_Restart.PerformClick()
@@ -348,7 +348,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J15_AboutOpensAndCloses()
+    Public Sub AboutOpensAndCloses()
         Ui.Run(Sub()
                    Start()
                    Dim Title As String = ""
@@ -364,7 +364,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J16_ReadMeFallsBackToTheWebPageAndSaysWhenThatFails()
+    Public Sub ReadMeFallsBackToTheWebPageAndSaysWhenThatFails()
         Ui.Run(Sub()
                    Start()
                    Assert.True(File.Exists(Path.Combine(Path.GetDirectoryName(GetType(Form1).Assembly.Location), "HelpFile.htm")))
@@ -374,7 +374,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J17_ExitSavesTheSlotsAndSnoozeForTheNextStart()
+    Public Sub ExitSavesTheSlotsAndSnoozeForTheNextStart()
         Ui.Run(Sub()
                    Dim Program1 As Form1 = Start()
                    Dim Slot2 As New Form1.Avalue With {.Action = "Reminder", .FileName = "Water the plants", .DateValue = CStr(#3/4/2031 6:00:00 PM#), .Recurrence = "Monthly"}
@@ -393,7 +393,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub J18_StartupFlagStartsHiddenAndActiveOnTheSchedule()
+    Public Sub StartupFlagStartsHiddenAndActiveOnTheSchedule()
         Ui.Run(Sub()
                    Start()
                    Answer(Sub() Main.SASMnu_Schedule.PerformClick(),
